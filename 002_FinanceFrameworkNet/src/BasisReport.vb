@@ -14,7 +14,7 @@ Public Class BasisReport
     ''' One-based position of STARTHTML_KEYWORD in mstrBodyHTML. Labels that occur before it are
     ''' never matched by the properties.
     ''' </summary>
-    Private mlngStartHTML As Long
+    Private mlngStartHTML As Integer
     Private Const STARTHTML_KEYWORD As String = "現在の日時："
 
     '読み込み結果
@@ -50,7 +50,7 @@ Public Class BasisReport
     Public ReadOnly Property TorihikiNe()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -71,7 +71,7 @@ Public Class BasisReport
     '前日比(絶対値)
     Public ReadOnly Property ZenHiNe()
         Get
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -105,7 +105,7 @@ Public Class BasisReport
     Public ReadOnly Property ZenHiR()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -125,7 +125,7 @@ Public Class BasisReport
     Public ReadOnly Property ZenOwari()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -143,7 +143,7 @@ Public Class BasisReport
     Public ReadOnly Property Dekidaka()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -161,7 +161,7 @@ Public Class BasisReport
     Public ReadOnly Property JikaSougaku()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -180,7 +180,7 @@ Public Class BasisReport
     Public ReadOnly Property HajimeNe()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -198,7 +198,7 @@ Public Class BasisReport
     Public ReadOnly Property TakaNe()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -216,7 +216,7 @@ Public Class BasisReport
     Public ReadOnly Property YasuNe()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -235,7 +235,7 @@ Public Class BasisReport
     Public ReadOnly Property UriKehai()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -255,7 +255,7 @@ Public Class BasisReport
     Public ReadOnly Property KaiKehai()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -273,7 +273,7 @@ Public Class BasisReport
     Public ReadOnly Property Hakkzumi()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -294,7 +294,7 @@ Public Class BasisReport
     Public ReadOnly Property HaitouR()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -431,7 +431,7 @@ Public Class BasisReport
     '決算
     Public ReadOnly Property Kessan()
         Get
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -461,7 +461,7 @@ Public Class BasisReport
     Public ReadOnly Property TangenKabu()
         Get
             '値段を取得
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -484,7 +484,7 @@ Public Class BasisReport
             Dim strReturn As String
 
             '株名
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strPositionFrom As String
             Dim strPositionTo As String
@@ -508,7 +508,7 @@ Public Class BasisReport
         Get
             Dim strPositionFrom As String
             Dim strPositionTo As String
-            Dim lngPosition01 As Long
+            Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
             Dim strDairishaol As String
             Dim strReturn As String
@@ -637,7 +637,7 @@ Public Class BasisReport
     ''' "10.00".
     ''' </summary>
     Private Function mvalFncDataGet2(ByVal KEYWORD As String, ByVal KEYWORD2 As String, ByVal KEYWORD3 As String, ByVal strPositionKeywordFrom As String, ByVal strPositionKeywordFrom2 As String, ByVal strPositionKeywordFrom3 As String, ByVal strPositionKeywordTo As String)
-        Dim lngPosition01 As Long
+        Dim lngPosition01 As Integer
         Dim lngPosition02 As Long
         Dim strKey As String
 

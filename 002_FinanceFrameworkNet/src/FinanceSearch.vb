@@ -17,7 +17,7 @@ Public Class FinanceSearch
 	Private mdblTimeOut As Double
 
 	Private mstrBodyHTML As String
-	Private mlngStartHTML As Long
+	Private mlngStartHTML As Integer
 
 	Const STARTHTML_KEYWORD As String = "基本情報"
 
@@ -68,7 +68,7 @@ Public Class FinanceSearch
 		Dim objIE As Object
 
 		Dim objDocumentIE As mshtml.IHTMLDocument2
-		Dim lngStartBASE, lngEndBASE As Long
+		Dim lngStartBASE, lngEndBASE As Integer
 
 		Dim objIEFinish As mshtml.IHTMLDocument2
 		Dim objIEFinish4 As mshtml.IHTMLDocument4

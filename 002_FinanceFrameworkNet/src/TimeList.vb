@@ -23,7 +23,7 @@ Public Class TimeList
 	Private mdblTimeOut As Double
 
 	Private mstrBodyHTML As String
-	Private mlngStartHTML As Long
+	Private mlngStartHTML As Integer
 
 	Const STARTHTML_KEYWORD As String = "株価時系列データ"
 
@@ -149,7 +149,7 @@ Public Class TimeList
 		Dim strEndDekidaka As String
 		Dim strStartTyosei As String
 		Dim strEndTyosei As String
-		Dim lngStartBASE As Long
+		Dim lngStartBASE As Integer
 		Dim lngEndBASE As Long
 
 		Dim objIEFinish As mshtml.IHTMLDocument2
@@ -313,7 +313,7 @@ Public Class TimeList
 				' have no day part.
 				strStartKey = Year(datTempDate) & "年" & Month(datTempDate) & "月"
 			Else
-				strStartKey = Year(datTempDate) & "年" & Month(datTempDate) & "月" & Day(datTempDate) & "日"
+				strStartKey = Year(datTempDate) & "年" & Month(datTempDate) & "月" & DateAndTime.Day(datTempDate) & "日"
 			End If
 
 			lngStartBASE = InStr(mlngStartHTML, mstrBodyHTML, strStartKey)
@@ -348,7 +348,7 @@ Public Class TimeList
 							If mstrUnit = "m" Then
 								strStartKey = Year(datTempDate) & "年" & Month(datTempDate) & "月"
 							Else
-								strStartKey = Year(datTempDate) & "年" & Month(datTempDate) & "月" & Day(datTempDate) & "日"
+								strStartKey = Year(datTempDate) & "年" & Month(datTempDate) & "月" & DateAndTime.Day(datTempDate) & "日"
 							End If
 
 							lngStartBASE = InStr(mlngStartHTML, mstrBodyHTML, strStartKey)
@@ -356,7 +356,7 @@ Public Class TimeList
 							If mstrUnit = "m" Then
 								strStartKey = Year(datTempDate) & "年" & Month(datTempDate) & "月"
 							Else
-								strStartKey = Year(datTempDate) & "年" & Month(datTempDate) & "月" & Day(datTempDate) & "日"
+								strStartKey = Year(datTempDate) & "年" & Month(datTempDate) & "月" & DateAndTime.Day(datTempDate) & "日"
 							End If
 
 							lngStartBASE = InStr(lngStartBASE + 1, mstrBodyHTML, strStartKey)
