@@ -15,8 +15,8 @@ Module ModuleFinanceViewer
     End Function
 
     ''' <summary>
-    ''' Index 0 to 5 gives 5-minute steps in milliseconds, e.g. 2 gives 900000 (15 minutes); any
-    ''' other index returns 0.
+    ''' Index 0 to 5 gives 5-minute steps in milliseconds, e.g. 2 gives 900000 (15 minutes), and 6 to
+    ''' 8 give 40, 50 and 60 minutes, as ComboBoxTime lists them; any other index returns 0.
     ''' </summary>
     Public Function gintFncTimeInterval(ByVal intTimeIndex As Integer) As Integer
         Select Case intTimeIndex
@@ -32,6 +32,12 @@ Module ModuleFinanceViewer
                 gintFncTimeInterval = 1500000 ' 25 * 60 * 1000(1500sec))
             Case 5
                 gintFncTimeInterval = 1800000 '30 * 60 * 1000(1800sec))
+            Case 6
+                gintFncTimeInterval = 2400000 '40 * 60 * 1000(2400sec))
+            Case 7
+                gintFncTimeInterval = 3000000 '50 * 60 * 1000(3000sec))
+            Case 8
+                gintFncTimeInterval = 3600000 '60 * 60 * 1000(3600sec))
         End Select
     End Function
 

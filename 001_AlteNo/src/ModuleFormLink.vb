@@ -69,7 +69,7 @@ Module ModuleFormLink
         Dim booShijyouMei As Boolean        '項目　-   財務市場名
         
         ''' <summary>
-        ''' Used as an index for gintFncTimeInterval, only 0 to 5 give a nonzero interval.
+        ''' Used as an index for gintFncTimeInterval: 0 to 8 give ComboBoxTime's 5 to 60 minutes.
         ''' </summary>
         Dim intTimer As Integer
     End Structure
