@@ -7,9 +7,12 @@ Friend Module Dialogs
     Public Sub WhileModal(ByVal action As Action, ByVal answer As Func(Of Form, Boolean))
         Dim objTimer As New Timer With {.Interval = 200}
         AddHandler objTimer.Tick, Sub()
+                                      ' Stopped while an answer runs, so that its own clicks do not tick again.
+                                      objTimer.Stop()
                                       For Each objForm As Form In Application.OpenForms.Cast(Of Form).ToList()
                                           If objForm.Modal AndAlso answer(objForm) Then Exit For
                                       Next
+                                      objTimer.Start()
                                   End Sub
         objTimer.Start()
         Try

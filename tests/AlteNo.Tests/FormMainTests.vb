@@ -6,7 +6,7 @@ Public Class FormMainTests
         Dim objMain As FormMain = ShowMain()
         Dim objXml As New Xml.XmlDocument
 
-        Assert.Equal({"7203.T", "6758.T", "9984.T"}, objMain.ListView.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        Assert.Equal({"7203.T", "6758.T"}, objMain.ListView.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
         Assert.Equal({"コード", "市場", "銘柄", "取引値", "前日比", "前日終値", "出来高", "始値", "高値", "安値"}, objMain.ListView.Columns.Cast(Of ColumnHeader).Select(Function(x) x.Text))
         Assert.Equal({60, 50, 120, 70}, objMain.ListView.Columns.Cast(Of ColumnHeader).Take(4).Select(Function(x) x.Width))
         Assert.Equal("トヨタ自動車", objMain.ListView.Items(0).SubItems(2).Text)
@@ -19,7 +19,66 @@ Public Class FormMainTests
         objXml.Load(mstrDataFile)
         Assert.Equal("99", objXml.DocumentElement("ShijyouMei").InnerText)
         Assert.Equal("1", objXml.DocumentElement("ListKessan").InnerText)
-        Assert.Equal("7203.T,6758.T,9984.T", objXml.DocumentElement("FinancdCodeItem").InnerText)
+        Assert.Equal("7203.T,6758.T", objXml.DocumentElement("FinancdCodeItem").InnerText)
+    End Sub
+
+    <Fact>
+    Public Sub StartWithAnUnknownCodeShowsTheMessage()
+        Dim objMain As FormMain = Nothing
+        Dim strMessage As String = Nothing
+
+        IO.File.WriteAllText(mstrDataFile, IO.File.ReadAllText(mstrDataFile).Replace("7203.T,6758.T", "0000.T,6758.T"))
+        WhileModal(Sub() objMain = ShowMain(), Function(objForm)
+                                                   strMessage = CloseMessage(objForm)
+                                                   Return strMessage IsNot Nothing
+                                               End Function)
+
+        Assert.Equal("コード0000.T" & vbCrLf & "情報取得に失敗しました", strMessage)
+        Assert.Equal({1, 10}, objMain.ListView.Items.Cast(Of ListViewItem).Select(Function(x) x.SubItems.Count))
+        objMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AddStocksOffersMatchesNotYetListedAndAddsTheTicked()
+        Dim objMain As FormMain = ShowMain()
+        Dim strOffered() As String = Nothing
+
+        WhileModal(AddressOf objMain.MenuFinanceInsert.PerformClick, Function(objForm)
+                                                                          Dim objSearch As FormSearch = TryCast(objForm, FormSearch)
+                                                                          If objSearch Is Nothing Then Return False
+                                                                          objSearch.TextBoxSearch.Text = "ソ"
+                                                                          objSearch.ButtonSearch.PerformClick()
+                                                                          strOffered = objSearch.CheckedListBox.Items.Cast(Of String).ToArray()
+                                                                          objSearch.CheckedListBox.SetItemChecked(0, True)
+                                                                          objSearch.ButtonOk.PerformClick()
+                                                                          Return True
+                                                                      End Function)
+
+        Assert.Equal({"ソフトバンク"}, strOffered)
+        Assert.Equal({"7203.T", "6758.T", "9984.T"}, objMain.ListView.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        Assert.Equal("2,010", objMain.ListView.Items(2).SubItems(3).Text)
+        objMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SettingsRebuildTheListAndSetTheRefreshInterval()
+        Dim objMain As FormMain = ShowMain()
+
+        Assert.Equal(300000, objMain.Timer.Interval)
+        WhileModal(AddressOf objMain.MenuSettingSetting.PerformClick, Function(objForm)
+                                                                           Dim objSetting As FormSetting = TryCast(objForm, FormSetting)
+                                                                           If objSetting Is Nothing Then Return False
+                                                                           objSetting.CheckBoxShijyouMei.Checked = False
+                                                                           objSetting.CheckBoxKessan.Checked = True
+                                                                           objSetting.ComboBoxTime.SelectedIndex = 8
+                                                                           objSetting.ButtonOk.PerformClick()
+                                                                           Return True
+                                                                       End Function)
+
+        Assert.Equal({"コード", "銘柄", "取引値", "前日比", "前日終値", "出来高", "始値", "高値", "安値", "決算年月"}, objMain.ListView.Columns.Cast(Of ColumnHeader).Select(Function(x) x.Text))
+        Assert.Equal({"7203.T", "トヨタ自動車", "4,730", "-30", "4,760", "5,400,000", "4,710", "4,770", "4,680", "2008年03月"}, objMain.ListView.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text))
+        Assert.Equal(3600000, objMain.Timer.Interval)
+        objMain.Close()
     End Sub
 
     <Fact>
