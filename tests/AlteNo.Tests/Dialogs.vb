@@ -22,11 +22,11 @@ Friend Module Dialogs
         End Try
     End Sub
 
-    ''' <summary>Closes a MsgBox and returns its text, or Nothing for another form.</summary>
-    Public Function CloseMessage(ByVal objForm As Form) As String
+    ''' <summary>Answers a MsgBox and returns its text, or Nothing for another form.</summary>
+    Public Function CloseMessage(ByVal objForm As Form, Optional ByVal objAnswer As DialogResult = DialogResult.OK) As String
         If objForm.GetType().Name <> "MessageBoxForm" Then Return Nothing
         CloseMessage = CStr(objForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(objForm))
-        objForm.Close()
+        objForm.DialogResult = objAnswer
     End Function
 
     ''' <summary>Types a file name into a file dialog's open form and presses its save button.</summary>

@@ -82,6 +82,43 @@ Public Class FormMainTests
     End Sub
 
     <Fact>
+    Public Sub DeleteRemovesTheSelectedStockAfterYes()
+        Dim objMain As FormMain = ShowMain()
+        Dim strMessage As String = Nothing
+
+        objMain.ListView.Items(0).Selected = True
+        WhileModal(AddressOf objMain.MenuFinanceDelete.PerformClick, Function(objForm)
+                                                                          strMessage = CloseMessage(objForm, DialogResult.Yes)
+                                                                          Return strMessage IsNot Nothing
+                                                                      End Function)
+
+        Assert.Equal("選択した銘柄を削除してよろしいですか？", strMessage)
+        Assert.Equal({"6758.T"}, objMain.ListView.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        objMain.Close()
+        Assert.Contains("<FinancdCodeItem>6758.T</FinancdCodeItem>", IO.File.ReadAllText(mstrDataFile))
+    End Sub
+
+    <Fact>
+    Public Sub BackupCopiesTheSettingsAndRestoreLoadsThem()
+        Dim objMain As FormMain = ShowMain()
+        Dim strBackup As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        Dim strMessage As String = Nothing
+
+        WhileModal(AddressOf objMain.MenuSettingBackup.PerformClick, Function(objForm)
+                                                                          strMessage = CloseMessage(objForm)
+                                                                          Return strMessage IsNot Nothing OrElse AnswerFileDialog(objMain.SaveFileDialog, objForm, strBackup)
+                                                                      End Function)
+        Assert.Equal("バックアップ完了", strMessage)
+        Assert.Equal(IO.File.ReadAllText(mstrDataFile), IO.File.ReadAllText(strBackup))
+
+        IO.File.WriteAllText(strBackup, IO.File.ReadAllText(strBackup).Replace("7203.T,6758.T", "9984.T,6758.T"))
+        WhileModal(AddressOf objMain.MenuSettingRecovery.PerformClick, Function(objForm) AnswerFileDialog(objMain.OpenFileDialog, objForm, strBackup))
+        IO.File.Delete(strBackup)
+        Assert.Equal({"9984.T", "6758.T"}, objMain.ListView.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        objMain.Close()
+    End Sub
+
+    <Fact>
     Public Sub VersionShowsProgramAndLibraryVersions()
         Dim objVersion As New FormVersion
         objVersion.Show()
