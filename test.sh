@@ -8,7 +8,7 @@ dotnet build AlteNo.slnx
 mono stubs/quotesite/bin/Debug/net48/QuoteSite.exe "$port" &
 site=$!
 trap 'kill $site' EXIT
-until (echo > /dev/tcp/127.0.0.1/"$port") 2>/dev/null; do sleep 0.2; done
+until (echo > /dev/tcp/127.0.0.1/"$port") 2>/dev/null; do kill -0 $site; sleep 0.2; done
 cd tests/AlteNo.Tests/bin/Debug/net48
 http_proxy=http://127.0.0.1:$port/ MONO_IOMAP=all mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
   AlteNo.Tests.dll -noappdomain -parallel none
