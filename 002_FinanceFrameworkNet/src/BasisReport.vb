@@ -646,10 +646,12 @@ Public Class BasisReport
             lngPosition01 = InStr(mlngStartHTML, mstrBodyHTML, KEYWORD2)
             lngPosition01 = InStr(lngPosition01, mstrBodyHTML, strPositionKeywordFrom2)
             strKey = "key2"
+            strPositionKeywordFrom = strPositionKeywordFrom2
         ElseIf InStr(mlngStartHTML, mstrBodyHTML, KEYWORD3) <> 0 Then
             lngPosition01 = InStr(mlngStartHTML, mstrBodyHTML, KEYWORD3)
             lngPosition01 = InStr(lngPosition01, mstrBodyHTML, strPositionKeywordFrom3)
             strKey = "key3"
+            strPositionKeywordFrom = strPositionKeywordFrom3
         Else
             lngPosition01 = InStr(mlngStartHTML, mstrBodyHTML, KEYWORD)
             lngPosition01 = InStr(lngPosition01, mstrBodyHTML, strPositionKeywordFrom)

@@ -69,14 +69,15 @@ Public Class FormMainTests
                                                                            Dim objSetting As FormSetting = TryCast(objForm, FormSetting)
                                                                            If objSetting Is Nothing Then Return False
                                                                            objSetting.CheckBoxShijyouMei.Checked = False
+                                                                           objSetting.CheckBoxOneKabuHaito.Checked = True
                                                                            objSetting.CheckBoxKessan.Checked = True
                                                                            objSetting.ComboBoxTime.SelectedIndex = 8
                                                                            objSetting.ButtonOk.PerformClick()
                                                                            Return True
                                                                        End Function)
 
-        Assert.Equal({"コード", "銘柄", "取引値", "前日比", "前日終値", "出来高", "始値", "高値", "安値", "決算年月"}, objMain.ListView.Columns.Cast(Of ColumnHeader).Select(Function(x) x.Text))
-        Assert.Equal({"7203.T", "トヨタ自動車", "4,730", "-30", "4,760", "5,400,000", "4,710", "4,770", "4,680", "2008年03月"}, objMain.ListView.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text))
+        Assert.Equal({"コード", "銘柄", "取引値", "前日比", "前日終値", "出来高", "始値", "高値", "安値", "１株配当", "決算年月"}, objMain.ListView.Columns.Cast(Of ColumnHeader).Select(Function(x) x.Text))
+        Assert.Equal({"7203.T", "トヨタ自動車", "4,730", "-30", "4,760", "5,400,000", "4,710", "4,770", "4,680", "140", "2008年03月"}, objMain.ListView.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text))
         Assert.Equal(3600000, objMain.Timer.Interval)
         objMain.Close()
     End Sub

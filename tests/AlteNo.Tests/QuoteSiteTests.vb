@@ -14,20 +14,20 @@ Public Class QuoteSiteTests
         Assert.Equal("東証1部", objReport.ShijyouMei)
         Assert.Equal(New Object() {4730D, -30D, -0.63D, 4760D, 5400000D, 16309028D}, {objReport.TorihikiNe, objReport.ZenHiNe, objReport.ZenHiR, objReport.ZenOwari, objReport.Dekidaka, objReport.JikaSougaku})
         Assert.Equal(New Object() {4710D, 4770D, 4680D, "---", "---", 3447997492D, 2.96D}, {objReport.HajimeNe, objReport.TakaNe, objReport.YasuNe, objReport.UriKehai, objReport.KaiKehai, objReport.Hakkzumi, objReport.HaitouR})
-        Assert.Equal({"140.00", "8.72", "542.15", "1.25", "3772.64", "35.1", "14.5", "5.3", "541.74"}, New Object() {objReport.OneKabuHaito, objReport.KabukaSyuekiR, objReport.OneKabuRieki, objReport.JyunSisanBaiR, objReport.OneKabuKabunusi, objReport.KabunusiSihonHiR, objReport.KabunusiShihonRiekiR, objReport.SouSisanRiekiR, objReport.TyouseiOneKabueki}.Select(Function(x) CStr(x)))
+        Assert.Equal(New Object() {140D, 8.72D, 542.15D, 1.25D, 3772.64D, 35.1D, 14.5D, 5.3D, 541.74D}, {objReport.OneKabuHaito, objReport.KabukaSyuekiR, objReport.OneKabuRieki, objReport.JyunSisanBaiR, objReport.OneKabuKabunusi, objReport.KabunusiSihonHiR, objReport.KabunusiShihonRiekiR, objReport.SouSisanRiekiR, objReport.TyouseiOneKabueki})
         Assert.Equal("2008/3/01", objReport.Kessan)
         Assert.Equal(100D, objReport.TangenKabu)
     End Sub
 
-    ' The (連) figure comes first, then (単), then the plain label.
+    ' The (連) figure comes first, then (単), then the plain label; each is read as a number.
     <Theory>
-    <InlineData("7203.T", "542.15")>
-    <InlineData("6758.T", "122.58")>
-    <InlineData("9984.T", "10.44")>
-    Public Sub BasisReportReadsConsolidatedSingleOrPlainFigures(ByVal strCode As String, ByVal strEarnings As String)
+    <InlineData("7203.T", "140")>
+    <InlineData("6758.T", "25")>
+    <InlineData("9984.T", "2.5")>
+    Public Sub BasisReportReadsConsolidatedSingleOrPlainFigures(ByVal strCode As String, ByVal strDividend As String)
         Dim objReport As New FinanceFrameworkNet.BasisReport With {.FinanceCode = strCode}
         objReport.ReportGet()
-        Assert.Equal(strEarnings, CStr(objReport.OneKabuRieki))
+        Assert.Equal(Of Object)(CDec(strDividend), objReport.OneKabuHaito)
     End Sub
 
     <Fact>
