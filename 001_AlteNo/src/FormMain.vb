@@ -318,6 +318,7 @@ Public Class FormMain
         Timer.Enabled = False
 
         If ListView.SelectedIndices.Count = 0 Then
+            Timer.Enabled = True
             Exit Sub
         End If
 
@@ -880,10 +881,12 @@ Public Class FormMain
         Timer.Enabled = False
 
         If ListView.SelectedIndices.Count = 0 Then
+            Timer.Enabled = True
             Exit Sub
         End If
 
         If MsgBox("選択した銘柄を削除してよろしいですか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then
+            Timer.Enabled = True
             Exit Sub
         End If
 
@@ -961,10 +964,10 @@ Public Class FormMain
             Catch ex As Exception
                 MsgBox("バックアップできませんでした", MsgBoxStyle.Critical)
             End Try
-
-            'タイマースタート
-            Timer.Enabled = True
         End If
+
+        'タイマースタート
+        Timer.Enabled = True
 
     End Sub
 
@@ -994,10 +997,10 @@ Public Class FormMain
             Catch ex As Exception
                 MsgBox("復元できませんでした", MsgBoxStyle.Critical)
             End Try
-
-            'タイマースタート
-            Timer.Enabled = True
         End If
+
+        'タイマースタート
+        Timer.Enabled = True
 
     End Sub
 

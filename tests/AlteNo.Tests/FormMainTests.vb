@@ -100,6 +100,23 @@ Public Class FormMainTests
     End Sub
 
     <Fact>
+    Public Sub AnsweringNoOrCancellingTheBackupLeavesTheTimerRunning()
+        Dim objMain As FormMain = ShowMain()
+
+        objMain.ListView.Items(0).Selected = True
+        WhileModal(AddressOf objMain.MenuFinanceDelete.PerformClick, Function(objForm) CloseMessage(objForm, DialogResult.No) IsNot Nothing)
+        Assert.Equal({"7203.T", "6758.T"}, objMain.ListView.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        Assert.True(objMain.Timer.Enabled)
+
+        WhileModal(AddressOf objMain.MenuSettingBackup.PerformClick, Function(objForm)
+                                                                          objForm.DialogResult = DialogResult.Cancel
+                                                                          Return True
+                                                                      End Function)
+        Assert.True(objMain.Timer.Enabled)
+        objMain.Close()
+    End Sub
+
+    <Fact>
     Public Sub BackupCopiesTheSettingsAndRestoreLoadsThem()
         Dim objMain As FormMain = ShowMain()
         Dim strBackup As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
