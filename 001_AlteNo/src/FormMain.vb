@@ -973,6 +973,7 @@ Public Class FormMain
 
     'メインメニュー 復元
     Private Sub MenuSettingRecovery_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuSettingRecovery.Click
+        Dim xmlCheck As New System.Xml.XmlDocument
 
         'タイマー停止
         Timer.Enabled = False
@@ -983,6 +984,10 @@ Public Class FormMain
         If OpenFileDialog.ShowDialog() = DialogResult.OK Then
             'ファイルの復元
             Try
+                ' The chosen file is read as XML first, so a file that is not XML leaves the
+                ' settings file as it was.
+                xmlCheck.XmlResolver = Nothing
+                xmlCheck.Load(OpenFileDialog.FileName)
                 ' The restored file replaces the settings file in place. It is then loaded, and
                 ' the columns are rebuilt before the rows, in the same order as at startup.
                 System.IO.File.Copy(OpenFileDialog.FileName, gstrAppPath() & "\efvdata.dat", True)

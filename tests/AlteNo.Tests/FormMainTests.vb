@@ -121,6 +121,7 @@ Public Class FormMainTests
         Dim objMain As FormMain = ShowMain()
         Dim strBackup As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
         Dim strMessage As String = Nothing
+        Dim strSettings As String
 
         WhileModal(AddressOf objMain.MenuSettingBackup.PerformClick, Function(objForm)
                                                                           strMessage = CloseMessage(objForm)
@@ -129,7 +130,17 @@ Public Class FormMainTests
         Assert.Equal("バックアップ完了", strMessage)
         Assert.Equal(IO.File.ReadAllText(mstrDataFile), IO.File.ReadAllText(strBackup))
 
-        IO.File.WriteAllText(strBackup, IO.File.ReadAllText(strBackup).Replace("7203.T,6758.T", "9984.T,6758.T"))
+        ' A file that is not XML is refused and leaves the settings file as it was.
+        strSettings = IO.File.ReadAllText(strBackup)
+        IO.File.WriteAllText(strBackup, "not settings")
+        WhileModal(AddressOf objMain.MenuSettingRecovery.PerformClick, Function(objForm)
+                                                                            strMessage = CloseMessage(objForm)
+                                                                            Return strMessage IsNot Nothing OrElse AnswerFileDialog(objMain.OpenFileDialog, objForm, strBackup)
+                                                                        End Function)
+        Assert.Equal("復元できませんでした", strMessage)
+        Assert.Equal(strSettings, IO.File.ReadAllText(mstrDataFile))
+
+        IO.File.WriteAllText(strBackup, strSettings.Replace("7203.T,6758.T", "9984.T,6758.T"))
         WhileModal(AddressOf objMain.MenuSettingRecovery.PerformClick, Function(objForm) AnswerFileDialog(objMain.OpenFileDialog, objForm, strBackup))
         IO.File.Delete(strBackup)
         Assert.Equal({"9984.T", "6758.T"}, objMain.ListView.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
