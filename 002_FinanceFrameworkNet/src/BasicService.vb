@@ -15,15 +15,15 @@ Public Class BasicService
     End Property
     Public ReadOnly Property LinkCompanyURL(ByVal strFinanceCode As String) As String
         Get
-            ' Keeps the text before the first ".", so "7203.T" gives "7203". Without a "." the
-            ' length is -1 and Mid throws.
-            Return "http://profile.yahoo.co.jp/biz/fundamental/" & Trim(Mid(strFinanceCode, 1, InStr(strFinanceCode, ".") - 1)) & ".html"
+            ' Keeps the text before the first ".", so "7203.T" gives "7203". A code without a "."
+            ' is kept whole.
+            Return "http://profile.yahoo.co.jp/biz/fundamental/" & Trim(Mid(strFinanceCode, 1, InStr(strFinanceCode & ".", ".") - 1)) & ".html"
         End Get
     End Property
     Public ReadOnly Property LinkBulletinBoardURL(ByVal strFinanceCode As String) As String
         Get
             ' Same cut as the company link but untrimmed, so spaces before the "." stay.
-            Return "http://messages.yahoo.co.jp/?action=q&board=" & Mid(strFinanceCode, 1, InStr(strFinanceCode, ".") - 1)
+            Return "http://messages.yahoo.co.jp/?action=q&board=" & Mid(strFinanceCode, 1, InStr(strFinanceCode & ".", ".") - 1)
         End Get
     End Property
     Public ReadOnly Property LinkJavaChartURL(ByVal strFinanceCode As String) As String

@@ -545,7 +545,7 @@ Public Class BasisReport
         Dim objhtmldoc2 As mshtml.IHTMLDocument2
         Dim objhtmldoc4 As mshtml.IHTMLDocument4
         Dim objTemp2 As mshtml.IHTMLDocument2
-        Dim sinTimeStart As Single
+        Dim sinTimeStart As Double
         Dim booCompleat As Boolean
 
         '株式コードが取得できなかった処理を行う
@@ -571,18 +571,18 @@ Public Class BasisReport
         '苦肉の策
         '----
         objTemp2 = objhtmldoc4.createDocumentFromUrl(gstrFncBasisURL(mstrCode), Nothing)
-        ' Timer counts seconds since midnight, so the deadline is an absolute Timer value. With
-        ' Timer at 3600.0 and TimeOut 5, the deadline is 3605.0.
+        ' The deadline is in seconds of the Stopwatch clock, which does not wrap at midnight. With
+        ' the clock at 3600.0 and TimeOut 5, the deadline is 3605.0.
         If msinTimeOut = 0 Then
-            sinTimeStart = Microsoft.VisualBasic.DateAndTime.Timer + 10
+            sinTimeStart = Stopwatch.GetTimestamp() / Stopwatch.Frequency + 10
         Else
-            sinTimeStart = Microsoft.VisualBasic.DateAndTime.Timer + msinTimeOut
+            sinTimeStart = Stopwatch.GetTimestamp() / Stopwatch.Frequency + msinTimeOut
         End If
 
         ' Polls every 100 ms until the deadline. DoEvents lets this thread process messages while
         ' waiting, so readyState can reach "complete" without leaving the loop. The longest wait
         ' is about the timeout plus one poll.
-        Do Until sinTimeStart < Microsoft.VisualBasic.DateAndTime.Timer
+        Do Until sinTimeStart < Stopwatch.GetTimestamp() / Stopwatch.Frequency
             System.Windows.Forms.Application.DoEvents()
             If objTemp2.readyState = "complete" Then
                 booCompleat = True

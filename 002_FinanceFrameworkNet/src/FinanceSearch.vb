@@ -96,13 +96,13 @@ Public Class FinanceSearch
 
 		' TimeOut 0 falls back to READY_TIME, so a wait limit always applies.
 		If mdblTimeOut = 0 Then
-			dblEndTime = DateAndTime.Timer + READY_TIME	' 10秒
+			dblEndTime = Stopwatch.GetTimestamp() / Stopwatch.Frequency + READY_TIME	' 10秒
 		Else
-			dblEndTime = DateAndTime.Timer + mdblTimeOut
+			dblEndTime = Stopwatch.GetTimestamp() / Stopwatch.Frequency + mdblTimeOut
 		End If
 
 		' データ取得終了を判定
-		Do While dblEndTime >= DateAndTime.Timer
+		Do While dblEndTime >= Stopwatch.GetTimestamp() / Stopwatch.Frequency
 			' Pumps pending messages so the load can progress on this thread. It checks every 100
 			' ms until the page is complete or the deadline passes.
 			Application.DoEvents()

@@ -179,13 +179,13 @@ Public Class TimeList
 		objIEFinish = objIEFinish4.createDocumentFromUrl(gstrFncTimeURL(mstrCode, mdatFromDate, mdatToDate, mstrUnit, 0), vbNullString)
 
 		If mdblTimeOut = 0 Then
-			dblEndTime = DateAndTime.Timer + READY_TIME	' 10秒
+			dblEndTime = Stopwatch.GetTimestamp() / Stopwatch.Frequency + READY_TIME	' 10秒
 		Else
-			dblEndTime = DateAndTime.Timer + mdblTimeOut
+			dblEndTime = Stopwatch.GetTimestamp() / Stopwatch.Frequency + mdblTimeOut
 		End If
 
 		' データ取得終了を判定
-		Do While dblEndTime >= DateAndTime.Timer
+		Do While dblEndTime >= Stopwatch.GetTimestamp() / Stopwatch.Frequency
 			Application.DoEvents()
 
 			If objIEFinish.readyState = "complete" Then
@@ -260,15 +260,16 @@ Public Class TimeList
 			If lngTotalCount >= 50 Then
 				objIEFinish = Nothing
 				objIEFinish = objIEFinish4.createDocumentFromUrl(gstrFncTimeURL(mstrCode, mdatFromDate, mdatToDate, mstrUnit, Fix(lngListCount / 50) * 50), vbNullString)
+				booLoadFinish = False
 
 				If mdblTimeOut = 0 Then
-					dblEndTime = DateAndTime.Timer + READY_TIME	' 10秒
+					dblEndTime = Stopwatch.GetTimestamp() / Stopwatch.Frequency + READY_TIME	' 10秒
 				Else
-					dblEndTime = DateAndTime.Timer + mdblTimeOut
+					dblEndTime = Stopwatch.GetTimestamp() / Stopwatch.Frequency + mdblTimeOut
 				End If
 
 				' データ取得終了を判定
-				Do While dblEndTime >= DateAndTime.Timer
+				Do While dblEndTime >= Stopwatch.GetTimestamp() / Stopwatch.Frequency
 					Application.DoEvents()
 
 					If objIEFinish.readyState = "complete" Then

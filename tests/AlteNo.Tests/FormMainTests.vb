@@ -165,8 +165,9 @@ Public Class FormMainTests
         Assert.Equal("http://profile.yahoo.co.jp/biz/fundamental/7203.html", objService.LinkCompanyURL("7203.T"))
         Assert.Equal("http://messages.yahoo.co.jp/?action=q&board=7203", objService.LinkBulletinBoardURL("7203.T"))
         Assert.Equal("http://achart.yahoo.co.jp/chart.html?s=7203.T", objService.LinkJavaChartURL("7203.T"))
-        ' A code without a "." has no company page.
-        Assert.Throws(Of ArgumentException)(Function() objService.LinkCompanyURL("7203"))
+        ' A code without a "." is used whole.
+        Assert.Equal("http://profile.yahoo.co.jp/biz/fundamental/7203.html", objService.LinkCompanyURL("7203"))
+        Assert.Equal("http://messages.yahoo.co.jp/?action=q&board=7203", objService.LinkBulletinBoardURL("7203"))
     End Sub
 
 End Class

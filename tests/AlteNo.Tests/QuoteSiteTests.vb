@@ -77,6 +77,7 @@ Public Class QuoteSiteTests
     <Fact>
     Public Sub TimeListReadsDailyRowsAcrossPages()
         Dim objList As New FinanceFrameworkNet.TimeList With {.FinanceCode = "7203.T", .FromDate = #5/1/2008#, .ToDate = #9/12/2008#, .Unit = "d"}
+        Dim objProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
 
         objList.ReportGet()
 
@@ -84,6 +85,16 @@ Public Class QuoteSiteTests
         Assert.Equal(97, objList.ListCount)
         Assert.Equal({#9/12/2008#, #7/4/2008#, #5/1/2008#}, {objList.ListDate(0), objList.ListDate(50), objList.ListDate(96)})
         Assert.Equal({4300D, 4320D, 4260D, 4270D, 8800000D, 4270D}, {objList.HajimeNe(50), objList.TakaNe(50), objList.YasuNe(50), objList.OwariNe(50), objList.Dekidaka(50), objList.TyoseiOwariNe(50)})
+
+        ' The second page never completes within the second, so the download fails.
+        objList.TimeOut = 1
+        Net.WebRequest.DefaultWebProxy = New FirstPageProxy(objProxy)
+        Try
+            objList.ReportGet()
+        Finally
+            Net.WebRequest.DefaultWebProxy = objProxy
+        End Try
+        Assert.False(objList.ResultStatus)
     End Sub
 
     <Fact>
@@ -102,4 +113,25 @@ Public Class QuoteSiteTests
         Assert.Equal({4460D, 4810D, 4310D, 4780D, 149500000D}, {objList.HajimeNe(1), objList.TakaNe(1), objList.YasuNe(1), objList.OwariNe(1), objList.Dekidaka(1)})
     End Sub
 
+End Class
+
+''' <summary>Sends the first page of a price history to the quote stand-in and later pages to a port where no server answers.</summary>
+Friend Class FirstPageProxy
+    Implements Net.IWebProxy
+
+    Private ReadOnly mobjProxy As Net.IWebProxy
+
+    Public Sub New(ByVal objProxy As Net.IWebProxy)
+        mobjProxy = objProxy
+    End Sub
+
+    Public Property Credentials As Net.ICredentials Implements Net.IWebProxy.Credentials
+
+    Public Function GetProxy(ByVal destination As Uri) As Uri Implements Net.IWebProxy.GetProxy
+        Return If(destination.Query.Contains("&y=0&"), mobjProxy.GetProxy(destination), New Uri("http://127.0.0.1:9/"))
+    End Function
+
+    Public Function IsBypassed(ByVal host As Uri) As Boolean Implements Net.IWebProxy.IsBypassed
+        Return False
+    End Function
 End Class
