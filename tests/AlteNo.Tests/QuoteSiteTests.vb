@@ -33,7 +33,6 @@ Public Class QuoteSiteTests
     <Fact>
     Public Sub BasisReportFailsForAnUnknownCodeAndOnTimeout()
         Dim objReport As New FinanceFrameworkNet.BasisReport With {.FinanceCode = "0000.T"}
-        Dim objProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
 
         objReport.ReportGet()
         Assert.False(objReport.ResultStatus)
@@ -41,12 +40,7 @@ Public Class QuoteSiteTests
         ' No server answers, so the page never completes within the second.
         objReport.FinanceCode = "7203.T"
         objReport.TimeOut = 1
-        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9/")
-        Try
-            objReport.ReportGet()
-        Finally
-            Net.WebRequest.DefaultWebProxy = objProxy
-        End Try
+        CallThroughProxy(New Net.WebProxy("http://127.0.0.1:9/"), AddressOf objReport.ReportGet)
         Assert.False(objReport.ResultStatus)
     End Sub
 
@@ -77,7 +71,6 @@ Public Class QuoteSiteTests
     <Fact>
     Public Sub TimeListReadsDailyRowsAcrossPages()
         Dim objList As New FinanceFrameworkNet.TimeList With {.FinanceCode = "7203.T", .FromDate = #5/1/2008#, .ToDate = #9/12/2008#, .Unit = "d"}
-        Dim objProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
 
         objList.ReportGet()
 
@@ -88,12 +81,7 @@ Public Class QuoteSiteTests
 
         ' The second page never completes within the second, so the download fails.
         objList.TimeOut = 1
-        Net.WebRequest.DefaultWebProxy = New FirstPageProxy(objProxy)
-        Try
-            objList.ReportGet()
-        Finally
-            Net.WebRequest.DefaultWebProxy = objProxy
-        End Try
+        CallThroughProxy(New FirstPageProxy(Net.WebRequest.DefaultWebProxy), AddressOf objList.ReportGet)
         Assert.False(objList.ResultStatus)
     End Sub
 
@@ -113,9 +101,24 @@ Public Class QuoteSiteTests
         Assert.Equal({4460D, 4810D, 4310D, 4780D, 149500000D}, {objList.HajimeNe(1), objList.TakaNe(1), objList.YasuNe(1), objList.OwariNe(1), objList.Dekidaka(1)})
     End Sub
 
+    ' Makes the call through another proxy, then puts the test run's proxy back.
+    Private Sub CallThroughProxy(ByVal objProxy As Net.IWebProxy, ByVal objCall As Action)
+        Dim objSaved As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+
+        Net.WebRequest.DefaultWebProxy = objProxy
+        Try
+            objCall()
+        Finally
+            Net.WebRequest.DefaultWebProxy = objSaved
+        End Try
+    End Sub
+
 End Class
 
-''' <summary>Sends the first page of a price history to the quote stand-in and later pages to a port where no server answers.</summary>
+''' <summary>
+''' Sends the first page of a price history to the quote stand-in and later pages to a port where no
+''' server answers.
+''' </summary>
 Friend Class FirstPageProxy
     Implements Net.IWebProxy
 
