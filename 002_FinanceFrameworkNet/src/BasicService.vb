@@ -34,7 +34,7 @@ Public Class BasicService
 
     Public ReadOnly Property FrameworkVersion() As String
         Get
-            Return "1.0.0"
+            Return Framework_Version
         End Get
     End Property
 

@@ -510,19 +510,19 @@ Public Class BasisReport
             Dim strPositionTo As String
             Dim lngPosition01 As Integer
             Dim lngPosition02 As Long
-            Dim strDairishaol As String
+            Dim strShortCode As String
             Dim strReturn As String
 
             ' Drops the last two characters of the code, so the code must be at least two
             ' characters long. A six-character code keeps its first four.
-            strDairishaol = Mid(mstrCode, 1, Len(mstrCode) - 2)
+            strShortCode = Mid(mstrCode, 1, Len(mstrCode) - 2)
 
             ' (大阪 : 2612)</TD>
             strPositionFrom = "</B> ("
             ' The market name is the text after "</B> (" up to ":" followed by the shortened code
             ' and ")</TD>". The match is literal, so spacing around the colon must match the page
             ' exactly.
-            strPositionTo = ":" & strDairishaol & ")</TD>"
+            strPositionTo = ":" & strShortCode & ")</TD>"
 
             lngPosition01 = InStr(mlngStartHTML, mstrBodyHTML, "<TD noWrap>&nbsp;<B>")
             lngPosition01 = InStr(lngPosition01, mstrBodyHTML, strPositionFrom)
@@ -544,8 +544,8 @@ Public Class BasisReport
         Dim objhtmldoc As Object
         Dim objhtmldoc2 As mshtml.IHTMLDocument2
         Dim objhtmldoc4 As mshtml.IHTMLDocument4
-        Dim objTemp2 As mshtml.IHTMLDocument2
-        Dim sinTimeStart As Double
+        Dim objhtmldocPage As mshtml.IHTMLDocument2
+        Dim dblEndTime As Double
         Dim booCompleat As Boolean
 
         '株式コードが取得できなかった処理を行う
@@ -560,31 +560,30 @@ Public Class BasisReport
         objhtmldoc4 = objhtmldoc
 
         'オブジェクト初期化
-        objTemp2 = objhtmldoc2
         ' Gives the host document content and closes it before createDocumentFromUrl is called on
         ' it.
-        objTemp2.write(New Object() {"<html></html>"})
+        objhtmldoc2.write("<html></html>")
         objhtmldoc2.close()
 
         'HTTPオブジェクト生成
         '----
         '苦肉の策
         '----
-        objTemp2 = objhtmldoc4.createDocumentFromUrl(gstrFncBasisURL(mstrCode), Nothing)
+        objhtmldocPage = objhtmldoc4.createDocumentFromUrl(gstrFncBasisURL(mstrCode), Nothing)
         ' The deadline is in seconds of the Stopwatch clock, which does not wrap at midnight. With
         ' the clock at 3600.0 and TimeOut 5, the deadline is 3605.0.
         If msinTimeOut = 0 Then
-            sinTimeStart = Stopwatch.GetTimestamp() / Stopwatch.Frequency + 10
+            dblEndTime = Stopwatch.GetTimestamp() / Stopwatch.Frequency + READY_TIME
         Else
-            sinTimeStart = Stopwatch.GetTimestamp() / Stopwatch.Frequency + msinTimeOut
+            dblEndTime = Stopwatch.GetTimestamp() / Stopwatch.Frequency + msinTimeOut
         End If
 
         ' Polls every 100 ms until the deadline. DoEvents lets this thread process messages while
         ' waiting, so readyState can reach "complete" without leaving the loop. The longest wait
         ' is about the timeout plus one poll.
-        Do Until sinTimeStart < Stopwatch.GetTimestamp() / Stopwatch.Frequency
+        Do Until dblEndTime < Stopwatch.GetTimestamp() / Stopwatch.Frequency
             System.Windows.Forms.Application.DoEvents()
-            If objTemp2.readyState = "complete" Then
+            If objhtmldocPage.readyState = "complete" Then
                 booCompleat = True
                 Exit Do
             End If
@@ -594,12 +593,12 @@ Public Class BasisReport
         If booCompleat = False Then
             mbooResultStatus = False
             objhtmldoc4 = Nothing
-            objTemp2 = Nothing
+            objhtmldocPage = Nothing
             Exit Sub
         End If
 
         ' Late-bound call through CObj, which needs Option Strict Off.
-        mstrBodyHTML = CObj(objTemp2).documentElement.outerHTML
+        mstrBodyHTML = CObj(objhtmldocPage).documentElement.outerHTML
 
         '"現在の日時："の存在を確認し、存在しない場合はエラーとする(無料コンテンツが見れない)
         '<tr><td class="title" align="center" colspan="2">現在の日時：2008年09月15日 16時00分</td><td class="date" colspan="4">ヤフーファイナンス提供：2008年09月16日</td><td class="date" align="right"><a onclick="open_form(750, 580);" href="javascript:void(0)">→企業プロファイルを見る</a></td></tr></table>
@@ -608,7 +607,7 @@ Public Class BasisReport
         ' At this point mstrBodyHTML already holds the new page, but mlngStartHTML is 0.
         If mlngStartHTML = 0 Then
             objhtmldoc4 = Nothing
-            objTemp2 = Nothing
+            objhtmldocPage = Nothing
             mbooResultStatus = False
             Exit Sub
         End If
