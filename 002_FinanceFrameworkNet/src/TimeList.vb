@@ -159,11 +159,11 @@ Public Class TimeList
 		Dim datTempDate As Date
 		Dim lngListCount As Long
 		Dim lngTotalCount As Long
-		Dim lngLimitCount As Long
+		Dim lngSplitPosition As Long
 
 		Dim lngDiff As Long
 
-		Dim strTemp As String
+		Dim strSplitKey As String
 
 		mlngStartHTML = 0
 		mbooResultStatus = False
@@ -234,7 +234,7 @@ Public Class TimeList
 		strEndTyosei = "</SMALL>"
 
 		' 分割考慮キー
-		strTemp = "分割:"
+		strSplitKey = "分割:"
 
 		' 配列サイズを設定
 		lngDiff = DateDiff("d", mdatFromDate, mdatToDate)
@@ -322,10 +322,10 @@ Public Class TimeList
 			' notice, and that match is skipped. A result of 0 means there is no marker.
 			If lngStartBASE <> 0 Then
 				' 念のため、データが期待している位置か判定する
-				lngLimitCount = InStr(lngStartBASE, mstrBodyHTML, strTemp)
+				lngSplitPosition = InStr(lngStartBASE, mstrBodyHTML, strSplitKey)
 
 				' 週単位解析時に、日付の直後に分割があった場合は読み飛ばす
-				If Not (mstrUnit = "w" And lngLimitCount <= lngStartBASE + 100 And lngLimitCount <> 0) Then
+				If Not (mstrUnit = "w" And lngSplitPosition <= lngStartBASE + 100 And lngSplitPosition <> 0) Then
 					' 日付を設定
 					If mstrUnit = "m" Then
 						' Monthly rows are dated on the first day of the month.
