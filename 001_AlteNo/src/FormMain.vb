@@ -552,7 +552,7 @@ Public Class FormMain
         ' External DTDs and entities are not fetched while the file is parsed.
         xmlSetting.XmlResolver = Nothing
         ' The settings file must exist and be well-formed XML, or XmlDocument.Load throws.
-        xmlSetting.Load(gstrAppPath() & "\efvdata.dat")
+        xmlSetting.Load(gstrAppPath() & "\" & g_DataFile)
 
         Dim xmlRoot As Xml.XmlElement = xmlSetting.DocumentElement
         Dim xmlNode As Xml.XmlNode
@@ -714,7 +714,7 @@ Public Class FormMain
         xmlSetting.XmlResolver = Nothing
         ' Save reloads the existing file and rewrites only the elements already in it. A setting
         ' whose element is missing from the file is not added.
-        xmlSetting.Load(gstrAppPath() & "\efvdata.dat")
+        xmlSetting.Load(gstrAppPath() & "\" & g_DataFile)
 
         Dim xmlRoot As Xml.XmlElement = xmlSetting.DocumentElement
         Dim xmlNode As Xml.XmlNode
@@ -861,13 +861,13 @@ Public Class FormMain
             End Select
         Next
         ' The file is written back to the same path it was read from.
-        xmlSetting.Save(gstrAppPath() & "\efvdata.dat")
+        xmlSetting.Save(gstrAppPath() & "\" & g_DataFile)
 
     End Sub
 
     'ヘルプ オンラインヘルプ
     Private Sub MenuHelpOnline_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuHelpOnline.Click
-        System.Diagnostics.Process.Start("http://www.vendor.example/software.htm#financeviewer")
+        System.Diagnostics.Process.Start(g_OnlineHelpURL)
     End Sub
 
     'メインメニュー 銘柄削除
@@ -931,7 +931,7 @@ Public Class FormMain
     Private Sub FormMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
         'オンラインバージョンチェックを行う
-        Shell(gstrAppPath() & "\jwv.exe YOUR_APP_ID 0", 1)
+        Shell(gstrAppPath() & "\jwv.exe YOUR_APP_ID 0", AppWinStyle.NormalFocus)
 
         ' Paints the form once before the blocking fetch, so the window does not stay blank while
         ' the quotes load.
@@ -959,7 +959,7 @@ Public Class FormMain
             Try
                 ' The file is copied right after mSubDataSave, so the backup holds the current
                 ' list, column widths and flags.
-                System.IO.File.Copy(gstrAppPath() & "\efvdata.dat", SaveFileDialog.FileName, True)
+                System.IO.File.Copy(gstrAppPath() & "\" & g_DataFile, SaveFileDialog.FileName, True)
                 MsgBox("バックアップ完了")
             Catch ex As Exception
                 MsgBox("バックアップできませんでした", MsgBoxStyle.Critical)
@@ -990,7 +990,7 @@ Public Class FormMain
                 xmlCheck.Load(OpenFileDialog.FileName)
                 ' The restored file replaces the settings file in place. It is then loaded, and
                 ' the columns are rebuilt before the rows, in the same order as at startup.
-                System.IO.File.Copy(OpenFileDialog.FileName, gstrAppPath() & "\efvdata.dat", True)
+                System.IO.File.Copy(OpenFileDialog.FileName, gstrAppPath() & "\" & g_DataFile, True)
                 'データの再ロード
                 mSubDataLoad()
                 'ListViewの更新
