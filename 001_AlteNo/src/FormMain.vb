@@ -21,13 +21,11 @@ Public Class FormMain
         Dim A As Long
         Dim B As Long
         Dim intFinancdCodeDataCountOld As Long
-        Dim strFinanceCodeOld() As String
 
         'タイマー停止
         Timer.Enabled = False
         ' The current codes and their count go to the search form through gFormLinkSearch, so it
         ' can see what is already listed.
-        gFormLinkSearch.strSelectedFinanceCode = New String(0) {}
         gFormLinkSearch.strSelectedFinanceCode = mstrFinanceCode
         gFormLinkSearch.lngSelectedCount = mlngFinanceCount
 
@@ -36,7 +34,6 @@ Public Class FormMain
         If gFormLinkSearch.booStatus Then
             'リストビューにセットする。
             intFinancdCodeDataCountOld = mlngFinanceCount
-            strFinanceCodeOld = mstrFinanceCode
 
             ' Example: 3 stored codes and 2 picked codes give a count of 5. ReDim Preserve keeps
             ' indices 0 to 2, and the loop fills 3 and 4 from strFinanceCode(0) and (1).
@@ -546,7 +543,6 @@ Public Class FormMain
 
     'データ Load
     Private Sub mSubDataLoad()
-        Dim A As Integer
         Dim xmlSetting As New System.Xml.XmlDocument
 
         ' External DTDs and entities are not fetched while the file is parsed.
@@ -556,7 +552,6 @@ Public Class FormMain
 
         Dim xmlRoot As Xml.XmlElement = xmlSetting.DocumentElement
         Dim xmlNode As Xml.XmlNode
-        A = 0
 
         ' Only direct children of the root are read, matched by exact element name. Unknown names
         ' are ignored, and a setting whose element is absent keeps its current value. Every

@@ -62,14 +62,12 @@ Public Class FormSearch
     Private Sub ButtonOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOk.Click
         Dim i As Long
         Dim strFinanceCode() As String
-        Dim strFinanceName() As String
 
         ' With nothing ticked the dialog stays open and returns nothing.
         If CheckedListBox.CheckedItems.Count = 0 Then
             Exit Sub
         End If
         ReDim strFinanceCode(CheckedListBox.CheckedItems.Count - 1)
-        ReDim strFinanceName(CheckedListBox.CheckedItems.Count - 1)
         For i = 0 To CheckedListBox.CheckedItems.Count - 1
             ' CheckedIndices line up with mstrSearchFinanceCode because items and codes are
             ' appended together in ButtonSearch_Click.
